@@ -1,6 +1,7 @@
 ' Stand-in for the host's side of SAS.Shared.AddIns: a consumer whose active data is a CSV file.
 ' The header row names the columns; a column whose every non-blank value is a number is NUMERIC,
-' any other is CHARACTER with its longest value as its length.
+' any other is CHARACTER with its longest value as its length. The data set is the WORK library's
+' member named after the file.
 Imports System.Globalization
 Imports Microsoft.VisualBasic.FileIO
 
@@ -33,6 +34,14 @@ Namespace SAS.Shared.AddIns
         Public ReadOnly Property Accessor() As ISASTaskDataAccessor Implements ISASTaskData.Accessor
             Get
                 Return Me
+            End Get
+        End Property
+
+        Public ReadOnly Property Library() As String = "WORK" Implements ISASTaskData.Library
+
+        Public ReadOnly Property Member() As String Implements ISASTaskData.Member
+            Get
+                Return System.IO.Path.GetFileNameWithoutExtension(_path)
             End Get
         End Property
 

@@ -4,16 +4,26 @@ Imports System.Runtime.ExceptionServices
 Imports SAS.Shared.AddIns
 
 ''' <summary>
-''' Drives the dialogs as a user does: a timer that ticks inside a modal dialog's own message loop
-''' finds the dialog, works its controls and closes it.
+''' Drives the task's dialogs as a user does: a timer that ticks inside a modal dialog's own message
+''' loop finds the dialog, works its controls and closes it.
 ''' </summary>
 Friend Module DialogDriver
 
     ''' <summary>A CSV file with a character column and two numeric ones, written for one test.</summary>
-    Public Function WriteCsv() As String
+    Public Function WriteCsv(Optional ByVal header As String = "Region,Sales,Goal") As String
         Dim path As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "kpi" & Guid.NewGuid().ToString("N").Substring(0, 8) & ".csv")
-        File.WriteAllText(path, "Region,Sales,Goal" & vbLf & "East,42,50" & vbLf & """North, upper"",17.5," & vbLf)
+        File.WriteAllText(path, header & vbLf & "East,42,50" & vbLf & """North, upper"",17.5," & vbLf)
         Return path
+    End Function
+
+    ''' <summary>A new task connected to the CSV as the example connects it, given the state if any.</summary>
+    Public Function NewTask(ByVal csv As String, Optional ByVal state As String = Nothing) As GKPITask
+        Dim task As New GKPITask
+        task.Connect(New CsvTaskConsumer(csv))
+        If state IsNot Nothing Then
+            task.XmlState = state
+        End If
+        Return task
     End Function
 
     ''' <summary>
@@ -44,20 +54,33 @@ Friend Module DialogDriver
         End If
     End Sub
 
-    ''' <summary>Opens the dialog over the CSV with the model, and lets user work it.</summary>
-    Public Function Open(ByVal csv As String, ByVal model As GKPISettings, ByVal user As Action(Of GKPIForm)) As DialogResult
-        Dim result As DialogResult
-        Using form As New GKPIForm
-            form.Consumer = New CsvTaskConsumer(csv)
-            form.TaskModel = model
-            WhenShown(Function(f) f Is form, Sub(f) user(form), Sub() result = form.ShowDialog())
-        End Using
+    ''' <summary>Shows the task, lets user work its dialog, and returns what Show returns.</summary>
+    Public Function Show(ByVal task As GKPITask, ByVal user As Action(Of GKPIForm)) As ShowResult
+        Dim result As ShowResult
+        WhenShown(Function(f) TypeOf f Is GKPIForm, Sub(f) user(CType(f, GKPIForm)), Sub() result = task.Show(Nothing))
         Return result
+    End Function
+
+    ''' <summary>Shows the task, lets user work its dialog, presses Run and returns the task's program.</summary>
+    Public Function Run(ByVal task As GKPITask, ByVal user As Action(Of GKPIForm)) As String
+        Assert.Equal(ShowResult.RunNow, Show(task, Sub(form)
+                                                       user(form)
+                                                       Find(Of Button)(form, "btnOK").PerformClick()
+                                                   End Sub))
+        Return task.GetSasCode()
     End Function
 
     Public Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
+
+    Public Sub Pick(ByVal form As Form, ByVal comboBox As String, ByVal item As String)
+        Find(Of ComboBox)(form, comboBox).SelectedItem = item
+    End Sub
+
+    Public Sub Enter(ByVal form As Form, ByVal textBox As String, ByVal text As String)
+        Find(Of TextBox)(form, textBox).Text = text
+    End Sub
 
     ''' <summary>Selects the column in the list and the role in the tree, and presses Assign.</summary>
     Public Sub Assign(ByVal form As Form, ByVal role As String, ByVal column As String)
@@ -80,7 +103,7 @@ Friend Module DialogDriver
 
     ''' <summary>
     ''' Clicks the colour selector, clicks a cell of the colour dialog's palette and presses OK.
-    ''' Returns the colour of that cell.
+    ''' Returns the cell's colour.
     ''' </summary>
     Public Function ChooseColor(ByVal form As Form, ByVal selector As String, ByVal cell As Integer) As Color
         Dim chosen As Color
@@ -96,6 +119,7 @@ Friend Module DialogDriver
         Return chosen
     End Function
 
+    ''' <summary>The colour as the program writes it.</summary>
     Public Function Cx(ByVal color As Color) As String
         Return String.Format("cx{0:x2}{1:x2}{2:x2}", color.R, color.G, color.B)
     End Function

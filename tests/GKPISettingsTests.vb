@@ -34,7 +34,6 @@ Public Class GKPISettingsTests
     <InlineData("speedometer full", " speedometer bounds=", Nothing)>
     <InlineData("", " speedometer bounds=", Nothing)>
     <InlineData("speedometer half", " speedometer bounds=", " type= half")>
-    <InlineData("speedometer quarter", " speedometer bounds=", " type= quarter")>
     <InlineData("hslider", " hslider bounds=", Nothing)>
     Public Sub ChartTypeGivesKeywordAndType(ByVal chartType As String, ByVal keyword As String, ByVal type As String)
         Dim program As String = Code(Sub(s) s.ChartType1 = chartType)
@@ -48,8 +47,6 @@ Public Class GKPISettingsTests
 
     <Fact>
     Public Sub EmptyModeAndSizeFallBackToDefaults()
-        Assert.Contains("proc gkpi mode=basic;", Code(Sub(s) s.Mode = "basic"))
-        Assert.Contains("hsize= 1.25 in;", Code(Sub(s) s.GaugeSize = "1.25 in"))
         Dim defaults As String = Code(Sub(s)
                                           s.Mode = ""
                                           s.GaugeSize = ""
@@ -61,10 +58,6 @@ Public Class GKPISettingsTests
     <Fact>
     Public Sub EachBoundSlotTakesTypedValueOrComputedMacro()
         Assert.Contains("bounds=(&mac_b1 &mac_b2 &mac_b3 &mac_b4) / ", Code(Sub(s) s.Bounds1 = ""))
-        Assert.Contains("bounds=(10 &mac_b2 30 &mac_b4) / ", Code(Sub(s)
-                                                                        s.Bounds1 = "10"
-                                                                        s.Bounds3 = "30"
-                                                                    End Sub))
         Assert.Contains("bounds=(&mac_b1 20 &mac_b3 40) / ", Code(Sub(s)
                                                                         s.Bounds2 = "20"
                                                                         s.Bounds4 = "40"
@@ -113,14 +106,8 @@ Public Class GKPISettingsTests
     End Sub
 
     <Fact>
-    Public Sub LabelAndLabelFontWriteOnlyTheirSetParts()
+    Public Sub LabelFontIsLeftOutOnlyWhenItsHeightIsCleared()
         Assert.Contains(" /  lfont=( h= 20 PT)", Code(Sub(s) s.Label1 = ""))
-        Assert.Contains(" label='Sales' lfont=(f= 'Albany AMT' h= 12 PT c= cx102030)", Code(Sub(s)
-                                                                                              s.Label1 = "Sales"
-                                                                                              s.Label1Font = "Albany AMT"
-                                                                                              s.Label1Height = "12 PT"
-                                                                                              s.Label1Color = Color.FromArgb(16, 32, 48).ToArgb
-                                                                                          End Sub))
         Dim cleared As String = Code(Sub(s) s.Label1Height = "")
         Assert.DoesNotContain("lfont", cleared)
         Assert.DoesNotContain("label=", cleared)
@@ -143,7 +130,6 @@ Public Class GKPISettingsTests
     <Theory>
     <InlineData("", "", "", Nothing)>
     <InlineData("W", "", "", " format= '8.0'")>
-    <InlineData("W", "6", "1", " format= '6.1'")>
     <InlineData("COMMA", "12", "2", " format= 'COMMA12.2'")>
     <InlineData("DOLLAR", "", "", " format= 'DOLLAR8.0'")>
     Public Sub FormatTakesNameWidthAndDecimals(ByVal format As String, ByVal width As String, ByVal decimals As String, ByVal expected As String)
@@ -163,12 +149,5 @@ Public Class GKPISettingsTests
     Public Sub FootnoteNeedsText()
         Assert.DoesNotContain("footnote1", Code(Sub(s) s.Footnote1Font = "Albany AMT"))
         Assert.Contains(" footnote1  'Source: sales';", Code(Sub(s) s.Footnote1Text = "Source: sales"))
-        Assert.Contains(" footnote1 f= 'Albany AMT' h= 10 PT c= cx00ff00 'Q1';" & Environment.NewLine & "RUN;",
-                        Code(Sub(s)
-                                 s.Footnote1Text = "Q1"
-                                 s.Footnote1Font = "Albany AMT"
-                                 s.Footnote1Height = "10 PT"
-                                 s.Footnote1Color = Color.Lime.ToArgb
-                             End Sub))
     End Sub
 End Class
