@@ -82,7 +82,7 @@ Imports System.Drawing
     End Property
 
     ''' <summary>
-    ''' A literal actual value written as its own actual= option.
+    ''' A literal actual value, used only when ActualVar1 is empty.
     ''' </summary>
     Private _actualvalue As String = ""
     ''' <summary>
@@ -524,11 +524,13 @@ Imports System.Drawing
         sCode.AppendFormat("set {0}.{1};{2}", Libref, Member, System.Environment.NewLine)
         If Not _actual_var_1 = "" Then
             ' The 'name'n literal lets the column name contain spaces or other characters that are
-            ' not valid in a plain SAS name.
-            sCode.Append("call symput(""mac_actual_1"",'" & _actual_var_1 & "'n);" & System.Environment.NewLine)
+            ' not valid in a plain SAS name; a quote in the name is doubled.
+            sCode.Append("call symput(""mac_actual_1"",'" & _actual_var_1.Replace("'", "''") & "'n);" & System.Environment.NewLine)
+        ElseIf Not ActualValue = "" Then
+            sCode.Append("call symput(""mac_actual_1""," & ActualValue & ");" & System.Environment.NewLine)
         End If
         If Not _target_var_1 = "" Then
-            sCode.Append("call symput(""mac_target_1"",'" & _target_var_1 & "'n);" & System.Environment.NewLine)
+            sCode.Append("call symput(""mac_target_1"",'" & _target_var_1.Replace("'", "''") & "'n);" & System.Environment.NewLine)
         End If
         sCode.Append("run;" & System.Environment.NewLine)
         sCode.Append("" & System.Environment.NewLine)
@@ -618,8 +620,19 @@ Imports System.Drawing
         sCode.Append("    call symput(""mac_b3"",75000000000);" & System.Environment.NewLine)
         sCode.Append("    call symput(""mac_b4"",100000000000);" & System.Environment.NewLine)
         sCode.Append("  end;" & System.Environment.NewLine)
-        ' A negative actual sets none of the bound macros. An actual above 100000000000 sets only
-        ' mac_b1.
+        ' An actual above 100000000000 is its own top bound, and a negative actual its own lowest
+        ' bound, below a top bound of 0.
+        sCode.Append("  else do;" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b2"",&mac_actual_1*.25);" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b3"",&mac_actual_1*.75);" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b4"",&mac_actual_1);" & System.Environment.NewLine)
+        sCode.Append("  end;" & System.Environment.NewLine)
+        sCode.Append("end;" & System.Environment.NewLine)
+        sCode.Append("else do;" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b1"",&mac_actual_1);" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b2"",&mac_actual_1*.75);" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b3"",&mac_actual_1*.25);" & System.Environment.NewLine)
+        sCode.Append("    call symput(""mac_b4"",0);" & System.Environment.NewLine)
         sCode.Append("end;" & System.Environment.NewLine)
         sCode.Append("run;" & System.Environment.NewLine)
         sCode.Append("" & System.Environment.NewLine)
@@ -655,12 +668,12 @@ Imports System.Drawing
             sCode.Append(" " & _charttype1)
         End If
 
-        ' mac_actual_1 is only set when a variable is chosen, so this reference is written only in
-        ' that case.
+        ' An actual variable takes precedence, and the literal ActualValue is used only when no
+        ' variable is chosen.
         If Not _actual_var_1 = "" Then
             sCode.Append(" actual=&mac_actual_1")
         End If
-        If Not ActualValue = "" Then
+        If _actual_var_1 = "" And Not ActualValue = "" Then
             sCode.Append(" actual=" & ActualValue)
         End If
 
@@ -702,7 +715,7 @@ Imports System.Drawing
         End If
         If Not _label1 = "" Then
             sCode.Append(System.Environment.NewLine)
-            sCode.Append(" label='" & _label1 & "'")
+            sCode.Append(" label='" & _label1.Replace("'", "''") & "'")
         End If
         ' Label1Height defaults to "20 PT", so lfont=( ) is written unless that height has been
         ' cleared as well.
@@ -851,7 +864,7 @@ Imports System.Drawing
                 End If
 
             End If
-            sCode.Append(" '" & _footnote1text & "';")
+            sCode.Append(" '" & _footnote1text.Replace("'", "''") & "';")
 
             sCode.Append(System.Environment.NewLine)
         End If

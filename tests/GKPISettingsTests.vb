@@ -16,11 +16,11 @@ Public Class GKPISettingsTests
     Public Sub DataStepReadsTheChosenColumnsOnly()
         Dim both As String = Code(Sub(s)
                                       s.ActualVar1 = "Sales"
-                                      s.TargetVar1 = "Goal"
+                                      s.TargetVar1 = "Year's goal"
                                   End Sub)
         Assert.Contains("set WORK.SALES;" & Environment.NewLine, both)
         Assert.Contains("call symput(""mac_actual_1"",'Sales'n);", both)
-        Assert.Contains("call symput(""mac_target_1"",'Goal'n);", both)
+        Assert.Contains("call symput(""mac_target_1"",'Year''s goal'n);", both)
         Assert.Contains(" speedometer actual=&mac_actual_1 bounds=", both)
         Assert.Contains(" target=&mac_target_1", both)
 
@@ -80,6 +80,16 @@ Public Class GKPISettingsTests
     End Sub
 
     <Fact>
+    Public Sub ActualsOutsideTheTiersStillSetEveryBound()
+        Dim program As String = Code(Sub(s) s.ActualVar1 = "Sales")
+        Assert.Contains(String.Join(Environment.NewLine, {"  end;", "  else do;",
+            "    call symput(""mac_b2"",&mac_actual_1*.25);", "    call symput(""mac_b3"",&mac_actual_1*.75);", "    call symput(""mac_b4"",&mac_actual_1);",
+            "  end;", "end;", "else do;", "    call symput(""mac_b1"",&mac_actual_1);",
+            "    call symput(""mac_b2"",&mac_actual_1*.75);", "    call symput(""mac_b3"",&mac_actual_1*.25);", "    call symput(""mac_b4"",0);",
+            "end;", "run;"}), program)
+    End Sub
+
+    <Fact>
     Public Sub RangeColoursAreDefaultsUnlessChosen()
         Assert.Contains(" colors=(cxD06959  cxF1DC63  cx84AF5B )", Code(Sub(s) s.Bounds1Color = 0))
         Dim chosen As String = Code(Sub(s)
@@ -103,6 +113,17 @@ Public Class GKPISettingsTests
                                       End Sub)
         Assert.Contains(" target=80", literals)
         Assert.Contains(" speedometer actual=42 bounds=", literals)
+    End Sub
+
+    <Fact>
+    Public Sub ActualColumnWinsOverActualValueWhichOtherwiseFeedsTheBounds()
+        Dim both As String = Code(Sub(s)
+                                      s.ActualVar1 = "Sales"
+                                      s.ActualValue = "42"
+                                  End Sub)
+        Assert.Contains(" speedometer actual=&mac_actual_1 bounds=", both)
+        Assert.DoesNotContain("42", both)
+        Assert.Contains("call symput(""mac_actual_1"",42);" & Environment.NewLine & "run;", Code(Sub(s) s.ActualValue = "42"))
     End Sub
 
     <Fact>

@@ -78,12 +78,12 @@ Public Class GKPITaskTests
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
                 Assign(form, "Actual", "Sales")
-                Enter(form, "tbLabel1", "East")
+                Enter(form, "tbLabel1", "East's sales")
                 Pick(form, "cbLabel1Height", "16 PT")
                 chosen = ChooseColor(form, "scsLabel1Color", 20)
                 Pick(form, "cbLabel1Font", "Cumberland AMT")
             End Sub)
-        Assert.Contains(" label='East' lfont=(f= 'Cumberland AMT' h= 16 PT c= " & Cx(chosen) & ")", program)
+        Assert.Contains(" label='East''s sales' lfont=(f= 'Cumberland AMT' h= 16 PT c= " & Cx(chosen) & ")", program)
     End Sub
 
     <Fact>
@@ -92,12 +92,12 @@ Public Class GKPITaskTests
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
                 Assign(form, "Actual", "Sales")
-                Enter(form, "tbFootnote1Text", "Source: sales")
+                Enter(form, "tbFootnote1Text", "Source: East's desk")
                 Pick(form, "cbFootnote1Height", "10 PT")
                 chosen = ChooseColor(form, "scsFootnote1Color", 30)
                 Pick(form, "cbFootnote1Font", "Times New Roman/I")
             End Sub)
-        Assert.Contains(" footnote1 f= 'Times New Roman/I' h= 10 PT c= " & Cx(chosen) & " 'Source: sales';" & NL & "RUN;", program)
+        Assert.Contains(" footnote1 f= 'Times New Roman/I' h= 10 PT c= " & Cx(chosen) & " 'Source: East''s desk';" & NL & "RUN;", program)
     End Sub
 
     <Fact>
