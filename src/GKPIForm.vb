@@ -180,7 +180,7 @@ Public Class GKPIForm
         varParms.Name = colInfo.Name
         varParms.Label = colInfo.Label
         varParms.Format = colInfo.Format
-        varParms.Informat = colInfo.Format
+        varParms.Informat = colInfo.Informat
         varParms.MaxLength = colInfo.Length
         ' Every column group other than NUMERIC is shown to the selector as CHARACTER.
         If colInfo.Group = VariableGroup.NUMERIC Then
@@ -301,7 +301,7 @@ Public Class GKPIForm
     End Sub
     Private Sub cbLabel1Height_SelectedIndexChanged(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
-            Handles cbLabel1Height.SelectedIndexChanged
+            Handles cbLabel1Height.SelectedIndexChanged, cbLabel1Height.TextChanged
         ' Text is stored rather than SelectedItem, so the blank first entry stores an empty
         ' string.
         _taskModel.Label1Height = cbLabel1Height.Text
@@ -312,7 +312,7 @@ Public Class GKPIForm
 
     Private Sub cbLabelFont_SelectedIndexChanged(ByVal sender As System.Object, _
             ByVal e As System.EventArgs) _
-            Handles cbLabel1Font.SelectedIndexChanged
+            Handles cbLabel1Font.SelectedIndexChanged, cbLabel1Font.TextChanged
         ' The font lists use blank entries as group separators. Picking one stores an empty
         ' string, the same value as the leading blank item.
         _taskModel.Label1Font = cbLabel1Font.Text
@@ -324,7 +324,7 @@ Public Class GKPIForm
     End Sub
     Private Sub cbFootnote1Height_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbFootnote1Height.SelectedIndexChanged
+                Handles cbFootnote1Height.SelectedIndexChanged, cbFootnote1Height.TextChanged
         _taskModel.Footnote1Height = cbFootnote1Height.Text
     End Sub
     Private Sub scsFootnote1Color_ColorSelected(ByVal sender As Object, ByVal csea As SAS.SharedUI.Controls.SASColorSelectorColorSelectedEventArgs) Handles scsFootnote1Color.ColorSelected
@@ -333,13 +333,13 @@ Public Class GKPIForm
 
     Private Sub cbFootnote1Font_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbFootnote1Font.SelectedIndexChanged
+                Handles cbFootnote1Font.SelectedIndexChanged, cbFootnote1Font.TextChanged
         _taskModel.Footnote1Font = cbFootnote1Font.Text
     End Sub
     '  Controls for the bounds values category
     Private Sub cbBoundsHeight_SelectedIndexChanged(ByVal sender As System.Object, _
                ByVal e As System.EventArgs) _
-               Handles cbBoundsHeight.SelectedIndexChanged
+               Handles cbBoundsHeight.SelectedIndexChanged, cbBoundsHeight.TextChanged
         _taskModel.BoundsHeight = cbBoundsHeight.Text
     End Sub
     Private Sub scsBoundsColor_ColorSelected(ByVal sender As Object, ByVal csea As SAS.SharedUI.Controls.SASColorSelectorColorSelectedEventArgs) Handles scsBoundsColor.ColorSelected
@@ -348,30 +348,30 @@ Public Class GKPIForm
 
     Private Sub cbBoundsFont_SelectedIndexChanged(ByVal sender As System.Object, _
                ByVal e As System.EventArgs) _
-               Handles cbBoundsFont.SelectedIndexChanged
+               Handles cbBoundsFont.SelectedIndexChanged, cbBoundsFont.TextChanged
         _taskModel.BoundsFont = cbBoundsFont.Text
     End Sub
     Private Sub cbBoundsFormat_SelectedIndexChanged(ByVal sender As System.Object, _
                ByVal e As System.EventArgs) _
-               Handles cbBoundsFormat.SelectedIndexChanged
+               Handles cbBoundsFormat.SelectedIndexChanged, cbBoundsFormat.TextChanged
         _taskModel.BoundsFormat = cbBoundsFormat.Text
     End Sub
     Private Sub cbBoundsFormatWidth_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbBoundsFormatWidth.SelectedIndexChanged
+                Handles cbBoundsFormatWidth.SelectedIndexChanged, cbBoundsFormatWidth.TextChanged
         ' Stored as text: a blank entry or any typed value goes to the model unchanged.
         _taskModel.BoundsFormatWidth = cbBoundsFormatWidth.Text
     End Sub
     Private Sub cbBoundsFormatDecimal_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbBoundsFormatDecimal.SelectedIndexChanged
+                Handles cbBoundsFormatDecimal.SelectedIndexChanged, cbBoundsFormatDecimal.TextChanged
         _taskModel.BoundsFormatDecimal = cbBoundsFormatDecimal.Text
     End Sub
 
     '  Actual Values category
     Private Sub cbActualHeight_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbActualHeight.SelectedIndexChanged
+                Handles cbActualHeight.SelectedIndexChanged, cbActualHeight.TextChanged
         _taskModel.ActualHeight = cbActualHeight.Text
     End Sub
     Private Sub scsActualColor_ColorSelected(ByVal sender As Object, ByVal csea As SAS.SharedUI.Controls.SASColorSelectorColorSelectedEventArgs) Handles scsActualColor.ColorSelected
@@ -379,7 +379,7 @@ Public Class GKPIForm
     End Sub
     Private Sub cbActualFont_SelectedIndexChanged(ByVal sender As System.Object, _
                 ByVal e As System.EventArgs) _
-                Handles cbActualFont.SelectedIndexChanged
+                Handles cbActualFont.SelectedIndexChanged, cbActualFont.TextChanged
         _taskModel.ActualFont = cbActualFont.Text
     End Sub
 

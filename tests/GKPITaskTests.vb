@@ -110,11 +110,11 @@ Public Class GKPITaskTests
                 chosen = ChooseColor(form, "scsBoundsColor", 40)
                 Pick(form, "cbBoundsFont", "Thorndale AMT/B")
                 Pick(form, "cbBoundsFormat", "W")
-                Pick(form, "cbBoundsFormatWidth", "6")
+                Find(Of ComboBox)(form, "cbBoundsFormatWidth").Text = "20"
                 Pick(form, "cbBoundsFormatDecimal", "2")
             End Sub)
         Assert.Contains(NL & " bfont=(f= 'Thorndale AMT/B' h= 12 PT c= " & Cx(chosen) & ")", program)
-        Assert.Contains(NL & " format= '6.2';", program)
+        Assert.Contains(NL & " format= '20.2';", program)
     End Sub
 
     <Fact>
