@@ -10,7 +10,7 @@ Public Class GKPITaskTests
     Private Shared ReadOnly NL As String = Environment.NewLine
 
     <Fact>
-    Public Sub Job1_OpenListsTheColumnsAndRolesWithRunDisabled()
+    Public Sub OpenListsTheColumnsAndRolesWithRunDisabled()
         Dim result As ShowResult = Show(NewTask(WriteCsv()),
             Sub(form)
                 Assert.StartsWith("KPI", form.Text)
@@ -25,7 +25,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job2_AnAssignedActualEnablesRunAndRemovingClearsIt()
+    Public Sub AnAssignedActualEnablesRunAndRemovingClearsIt()
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
                 Dim run As Button = Find(Of Button)(form, "btnOK")
@@ -45,7 +45,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job3_KpiGroupSetsChartTypeModeAndSize()
+    Public Sub KpiGroupSetsChartTypeModeAndSize()
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
                 Assign(form, "Actual", "Sales")
@@ -59,7 +59,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job4_BoundsGroupSetsValuesAndRangeColours()
+    Public Sub BoundsGroupSetsValuesAndRangeColours()
         Dim chosen As Color
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
@@ -73,7 +73,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job5_LabelGroupSetsTextHeightColourAndFont()
+    Public Sub LabelGroupSetsTextHeightColourAndFont()
         Dim chosen As Color
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
@@ -87,7 +87,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job6_FootnoteGroupSetsTextHeightColourAndFont()
+    Public Sub FootnoteGroupSetsTextHeightColourAndFont()
         Dim chosen As Color
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
@@ -101,7 +101,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job7_KpiValuesGroupSetsTextAndFormat()
+    Public Sub KpiValuesGroupSetsTextAndFormat()
         Dim chosen As Color
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
@@ -118,7 +118,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job8_ActualValueGroupSetsItsText()
+    Public Sub ActualValueGroupSetsItsText()
         Dim chosen As Color
         Dim program As String = Run(NewTask(WriteCsv()),
             Sub(form)
@@ -131,7 +131,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job9_RunGivesTheProgramOfTheChoicesOnTheActiveData()
+    Public Sub RunGivesTheProgramOfTheChoicesOnTheActiveData()
         Dim csv As String = WriteCsv()
         Dim program As String = Run(NewTask(csv),
             Sub(form)
@@ -144,7 +144,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job10_SavedStateReopensTheDialogAsItWas()
+    Public Sub SavedStateReopensTheDialogAsItWas()
         Dim csv As String = WriteCsv()
         Dim first As GKPITask = NewTask(csv)
         Dim chosen As Color
@@ -172,7 +172,7 @@ Public Class GKPITaskTests
     End Sub
 
     <Fact>
-    Public Sub Job10_SavedColumnThatTheDataLacksIsLeftUnassigned()
+    Public Sub SavedColumnThatTheDataLacksIsLeftUnassigned()
         Dim saved As GKPITask = NewTask(WriteCsv("Region,Sales,Budget"))
         Run(saved, Sub(form)
                        Assign(form, "Actual", "Sales")
