@@ -67,7 +67,6 @@ Public Class GKPIForm
 
         ' The actual role
         Dim varRole As SASVariableSelector.AddRoleParams = New SASVariableSelector.AddRoleParams
-        varRole = New SASVariableSelector.AddRoleParams
         varRole.Name = actual_1_Role
         varRole.Type = SASVariableSelector.ROLETYPE.COLUMN
         ' MinNumVars 1 makes Actual the one required role. UpdateControls enforces this by

@@ -809,7 +809,7 @@ Imports System.Drawing
             ' "W" writes a bare width.decimals format. Any other value is written as the format
             ' name followed by the width. An empty width means 8 and an empty decimal means 0. For
             ' example, "W" with nothing else gives '8.0', and "COMMA" with 12 and 2 gives
-            ' 'COMMA122'? No: it gives 'COMMA12.2'.
+            ' 'COMMA12.2'.
             If _boundsformat = "W" Then
                 sCode.Append(" format= '")
                 If _boundsformatwidth = "" Then
